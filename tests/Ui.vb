@@ -28,6 +28,24 @@ Module Ui
         End Using
     End Function
 
+    ''' <summary>Asserts that the frame shows just one text line, at its top, on the background.</summary>
+    Sub AssertFrameShowsLine(form As Form, line As String)
+        Dim background = Color.FromArgb(Ui.Background(form))
+        Using expected As New Bitmap(Player(form).Width, Player(form).Height), graphics = Drawing.Graphics.FromImage(expected),
+              frame = Player(form).FrameBitmap
+            graphics.Clear(background)
+            graphics.DrawString(line, Player(form).Font, Brushes.Black, 0, 0)
+            Assert.Equal(Png(expected), Png(frame))
+        End Using
+    End Sub
+
+    Private Function Png(image As Bitmap) As Byte()
+        Using stream As New MemoryStream()
+            image.Save(stream, Imaging.ImageFormat.Png)
+            Return stream.ToArray()
+        End Using
+    End Function
+
     ''' <summary>
     ''' Answers the next file dialog: types fileName and clicks its accept button, or clicks Cancel
     ''' where fileName is Nothing.
