@@ -5,13 +5,16 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 
-build() {
-  dotnet build FlashPlayerControlSamples.slnx -nologo -v quiet "$@"
+# The Windows shell's stand-in: Mono loads it for "shell32.dll" from LD_LIBRARY_PATH.
+shell32() {
+  cc -shared -fPIC -o stubs/shell32/libshell32.so stubs/shell32/shell32.c
+  export LD_LIBRARY_PATH="$PWD/stubs/shell32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 }
 
 case "${1:-}" in
   test)
-    build
+    shell32
+    dotnet build FlashPlayerControlSamples.slnx -nologo -v quiet
     packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
     runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
     # Minimize asks the window manager, so the tests run under one.
@@ -20,6 +23,7 @@ case "${1:-}" in
     ;;
   start)
     project=$(ls "${2:?name a program folder, e.g. 007_Sample1SWFPlayer}"/src/*.vbproj)
+    shell32
     dotnet build "$project" -nologo -v quiet
     exe=$(dirname "$project")/bin/Debug/net48/$(basename "$project" .vbproj).exe
     if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi

@@ -11,9 +11,9 @@ Partial Public Class Form1
     End Sub
 
     Private Declare Function ShellExecuteA Lib "shell32.dll" _
-     (ByVal hwnd As Integer, ByVal lpOperation As String, _
-      ByVal lpFile As String, ByVal lpParameters As String, _
-      ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+     (ByVal hwnd As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lpOperation As String, _
+      <MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, _
+      <MarshalAs(UnmanagedType.LPStr)> ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
     ''' <summary>
     ''' Win32 nShowCmd value for showing the window.

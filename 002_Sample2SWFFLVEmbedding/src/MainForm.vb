@@ -9,10 +9,10 @@ Partial Public Class MainForm
 	Private strFLVPath As String
 	Private Declare Function ShellExecuteA Lib "shell32.dll" ( _
 		ByVal hwnd As Integer, _
-		ByVal lpOperation As String, _
-		ByVal lpFile As String, _
-		ByVal lpParameters As String, _
-		ByVal lpDirectory As String, _
+		<MarshalAs(UnmanagedType.LPStr)> ByVal lpOperation As String, _
+		<MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, _
+		<MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, _
+		<MarshalAs(UnmanagedType.LPStr)> ByVal lpDirectory As String, _
 		ByVal nShowCmd As Integer _
 	) As Integer
 

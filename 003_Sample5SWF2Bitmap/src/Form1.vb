@@ -12,7 +12,7 @@ Public Class Form1
     ''' With a Nothing operation, ShellExecute uses the default verb, so a URL opens in the default
     ''' browser. A zero hwnd gives no owner window.
     ''' </summary>
-    Private Declare Function ShellExecuteA Lib "shell32.dll" (ByVal hwnd As Int32, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Int32) As Int32
+    Private Declare Function ShellExecuteA Lib "shell32.dll" (ByVal hwnd As Int32, <MarshalAs(UnmanagedType.LPStr)> ByVal lpOperation As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpDirectory As String, ByVal nShowCmd As Int32) As Int32
     Private Const SW_SHOW As Int32 = 5
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

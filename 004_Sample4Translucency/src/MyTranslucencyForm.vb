@@ -15,10 +15,10 @@ Public Class MyTranslucencyForm
     Private Declare Function ShellExecuteA _
         Lib "shell32.dll" ( _
         ByVal hwnd As Integer, _
-        ByVal lpOperation As String, _
-        ByVal lpFile As String, _
-        ByVal lpParameters As String, _
-        ByVal lpDirectory As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpOperation As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpDirectory As String, _
         ByVal nShowCmd As Integer) As Integer
 
     Private Const WM_NCHITTEST = &H84

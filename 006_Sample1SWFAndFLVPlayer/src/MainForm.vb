@@ -4,7 +4,7 @@ Partial Public Class MainForm
 	''' <summary>
 	''' A Nothing operation opens the URL with its default handler.
 	''' </summary>
-	Private Declare Function ShellExecuteA Lib "shell32.dll" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+	Private Declare Function ShellExecuteA Lib "shell32.dll" (ByVal hwnd As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lpOperation As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 	Const SW_SHOW As Integer = 5
 	Dim strFLVPath As String
 
