@@ -5,9 +5,8 @@ Public Class LinkTests
 
     <Fact>
     Sub MoreAboutOpensTheProgramsPage()
-        Dim folder = NewFolder(), opened = Path.Combine(folder, "opened")
-        Dim xdgOpen = NewFile("xdg-open", Text.Encoding.ASCII.GetBytes(
-            "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & ".new' && mv '" & opened & ".new' '" & opened & "'" & vbLf))
+        Dim xdgOpen = Path.Combine(NewFolder(), "xdg-open"), opened = xdgOpen & ".url"
+        File.WriteAllText(xdgOpen, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & ".new' && mv '" & opened & ".new' '" & opened & "'" & vbLf)
         Process.Start("chmod", "+x " & xdgOpen).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(xdgOpen) & ":" & Environment.GetEnvironmentVariable("PATH"))
 
