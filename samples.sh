@@ -17,9 +17,10 @@ case "${1:-}" in
     dotnet build FlashPlayerControlSamples.slnx -nologo -v quiet
     packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
     runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-    # Minimize asks the window manager, so the tests run under one.
-    xvfb-run -a -s "-screen 0 1280x1024x24" sh -c \
-      "openbox >/dev/null 2>&1 & timeout 600 mono '$runner' tests/bin/Debug/net48/SamplesTests.dll -parallel none"
+    # Minimize asks the window manager, so the tests run under one, once it has taken the screen.
+    xvfb-run -a -s "-screen 0 1280x1024x24" sh -c "openbox >/dev/null 2>&1 &
+      until xprop -root _NET_SUPPORTING_WM_CHECK | grep -q 'window id'; do sleep 0.1; done
+      timeout 600 mono '$runner' tests/bin/Debug/net48/SamplesTests.dll -parallel none"
     ;;
   start)
     project=$(ls "${2:?name a program folder, e.g. 007_Sample1SWFPlayer}"/src/*.vbproj)

@@ -38,7 +38,8 @@ namespace FlashPlayerControlLibrary
             Point at = MousePosition;
             Message hitTest = Message.Create(Handle, WM_NCHITTEST, IntPtr.Zero, (IntPtr)(at.Y << 16 | at.X & 0xFFFF));
             WndProc(ref hitTest);
-            if (e.Button == MouseButtons.Left && hitTest.Result == (IntPtr)HTCAPTION) dragOffset = new Size(at - (Size)Location);
+            // Under a window manager that reparents, Mono may give Location relative to the frame; PointToScreen asks X.
+            if (e.Button == MouseButtons.Left && hitTest.Result == (IntPtr)HTCAPTION) dragOffset = new Size(at - (Size)PointToScreen(Point.Empty));
             base.OnMouseDown(e);
         }
 
