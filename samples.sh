@@ -14,7 +14,7 @@ shell32() {
 case "${1:-}" in
   test)
     shell32
-    dotnet build FlashPlayerControlSamples.slnx -nologo -v quiet
+    dotnet build Samples.slnx -nologo -v quiet
     packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
     runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
     # Minimize asks the window manager, so the tests run under one, once it has taken the screen.
