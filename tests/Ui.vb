@@ -48,9 +48,9 @@ Module Ui
 
     ''' <summary>
     ''' Answers the next file dialog: types fileName and clicks its accept button, or clicks Cancel
-    ''' where fileName is Nothing.
+    ''' where fileName is Nothing. Disposing the timer stops it waiting.
     ''' </summary>
-    Sub AnswerFileDialog(fileName As String)
+    Function AnswerFileDialog(fileName As String) As Timer
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
@@ -65,7 +65,8 @@ Module Ui
                 Next
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Function NewFolder() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
