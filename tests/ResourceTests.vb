@@ -68,6 +68,16 @@ Public Class ResourceTests
             Pump()
             Assert.Equal(MovieColour, Background(form))
 
+            ' Before an FLV is picked, the FLV player played from file asks for the video in vain.
+            Dim flvPlayer = Path.Combine(NewFolder(), "flvplayer.swf")
+            Using file = IO.File.Create(flvPlayer)
+                form.GetType().Assembly.GetManifestResourceStream("Sample1_SWF_And_FLV_Player.flvplayer.swf").CopyTo(file)
+            End Using
+            AnswerFileDialog(flvPlayer)
+            form.ButtonPlaySWF.PerformClick()
+            Pump()
+            AssertFrameShowsLine(form, "")
+
             AnswerFileDialog(video)
             form.ButtonPlayFLV.PerformClick()
             Pump()

@@ -56,7 +56,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Function FlashPlayerControl1_GlobalLoadExternalResource(ByVal strPath As String) As Stream Handles FlashPlayerControl1.GlobalLoadExternalResource
-		If (strPath = "http://FLV/FlashVideo.flv") Then
+		If (strPath = "http://FLV/FlashVideo.flv") AndAlso strFLVPath <> "" Then
 			Dim str As Stream
 			str = File.OpenRead(strFLVPath)
 			Return str
