@@ -87,6 +87,7 @@ Public Class PlayerTests
             form.SaveFrameButton.PerformClick()
         End Using
         Using frame As New Bitmap(saved)
+            Assert.Equal(Imaging.ImageFormat.Bmp, frame.RawFormat)
             Assert.Equal(size, frame.Size)
             Assert.Equal(MovieColour, frame.GetPixel(300, 200).ToArgb())
         End Using

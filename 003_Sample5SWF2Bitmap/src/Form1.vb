@@ -58,7 +58,7 @@ Public Class Form1
         '- Show SaveFileDialog.
         If SaveBMPFileDialog.ShowDialog = DialogResult.OK Then
             '- Save bitmap as a bmp file.
-            frameBitmap.Save(SaveBMPFileDialog.FileName)
+            frameBitmap.Save(SaveBMPFileDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
         End If
     End Sub
 End Class
