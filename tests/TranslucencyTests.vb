@@ -19,7 +19,7 @@ Public Class TranslucencyTests
             End Sub)
 
         Dim area = Screen.PrimaryScreen.WorkingArea
-        Assert.Equal(New Rectangle(area.Width \ 2 - 200, area.Height \ 2 - 200, 400, 400), bounds)
+        Assert.Equal(New Rectangle(area.X + area.Width \ 2 - 200, area.Y + area.Height \ 2 - 200, 400, 400), bounds)
         Assert.Equal(FormBorderStyle.None, form.FormBorderStyle)
         Assert.Equal(MovieColour, frame.GetPixel(200, 200).ToArgb())
         Assert.Contains("window state: Iconic", windowState)
