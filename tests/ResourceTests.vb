@@ -69,11 +69,9 @@ Public Class ResourceTests
             Assert.Equal(MovieColour, Background(form))
 
             ' Before an FLV is picked, the FLV player played from file asks for the video in vain.
-            Dim flvPlayer = Path.Combine(NewFolder(), "flvplayer.swf")
-            Using file = IO.File.Create(flvPlayer)
-                form.GetType().Assembly.GetManifestResourceStream("Sample1_SWF_And_FLV_Player.flvplayer.swf").CopyTo(file)
-            End Using
-            AnswerFileDialog(flvPlayer)
+            Dim flvPlayer As New MemoryStream()
+            form.GetType().Assembly.GetManifestResourceStream("Sample1_SWF_And_FLV_Player.flvplayer.swf").CopyTo(flvPlayer)
+            AnswerFileDialog(NewFile("flvplayer.swf", flvPlayer.ToArray()))
             form.ButtonPlaySWF.PerformClick()
             Pump()
             AssertFrameShowsLine(form, "")

@@ -26,7 +26,7 @@ Module MainModule
                MyForm.Width = 400
                MyForm.Height = 400
                ' "/" yields a Double that is rounded on assignment. On a 1920-pixel-wide work
-               ' area that starts at 0, 0 + 1920 / 2 - 400 / 2 = 760.
+               ' area whose left edge is at 0, Left = 0 + 1920 / 2 - 400 / 2 = 760.
                MyForm.Left = Screen.PrimaryScreen.WorkingArea.Left + Screen.PrimaryScreen.WorkingArea.Width / 2 - MyForm.Width / 2
                MyForm.Top = Screen.PrimaryScreen.WorkingArea.Top + Screen.PrimaryScreen.WorkingArea.Height / 2 - MyForm.Height / 2
 
