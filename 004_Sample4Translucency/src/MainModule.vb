@@ -1,7 +1,6 @@
 Imports FlashPlayerControlLibrary
 Imports System.Windows.Forms
 Imports System.Drawing
-Imports System.IO
 Imports System.Reflection
 
 Module MainModule
@@ -17,10 +16,9 @@ Module MainModule
                Dim MyForm As New MyTranslucencyForm
 
                ' Load and play the movie
-               Dim s As Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("Sample4_Translucency.movie.swf")
                ' The resource name is the root namespace plus the file name. Renaming either
                ' makes GetManifestResourceStream return Nothing.
-               MyForm.PutMovieFromStream(s)
+               MyForm.PutMovieFromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("Sample4_Translucency.movie.swf"))
 
                ' Size and position the window
                MyForm.Width = 400

@@ -110,10 +110,9 @@ Public Class MyTranslucencyForm
     ''' Context menu event handler
     ''' </summary>
     Private Sub OnMenuAbout(ByVal sender As Object, ByVal e As EventArgs)
-        Dim my_url As String = "http://www.product-vendor.example/dotnet/"
         ' A Nothing verb runs the default action for the URL, normally opening it in the
         ' browser. hwnd 0 gives it no owner window.
-        ShellExecuteA(0, Nothing, my_url, Nothing, Nothing, SW_SHOW)
+        ShellExecuteA(0, Nothing, "http://www.product-vendor.example/dotnet/", Nothing, Nothing, SW_SHOW)
 
     End Sub
 
@@ -121,8 +120,7 @@ Public Class MyTranslucencyForm
     ''' Context menu event handler
     ''' </summary>
     Private Sub OnMenuOrder(ByVal sender As Object, ByVal e As EventArgs)
-        Dim my_url As String = "http://www.product-vendor.example/dotnet/order.html"
-        ShellExecuteA(0, Nothing, my_url, Nothing, Nothing, SW_SHOW)
+        ShellExecuteA(0, Nothing, "http://www.product-vendor.example/dotnet/order.html", Nothing, Nothing, SW_SHOW)
     End Sub
 
 

@@ -27,11 +27,9 @@ Public Class Form1
         Me.OpenJPEGFileDialog.InitialDirectory = Path.GetDirectoryName(Application.ExecutablePath)
 
         'Put a movie from the resources
-        Dim sSWFMovieStream As Stream = Me.GetType().Assembly.GetManifestResourceStream("Sample2_SWF_Embedding.load_images.swf")
-
         ' GetManifestResourceStream returns Nothing unless the name matches an embedded resource
         ' exactly. Renaming the file or the root namespace would hand Nothing to the control.
-        Me.FlashPlayerControl1.PutMovieFromStream(sSWFMovieStream)
+        Me.FlashPlayerControl1.PutMovieFromStream(Me.GetType().Assembly.GetManifestResourceStream("Sample2_SWF_Embedding.load_images.swf"))
         ' Playback is started only after the movie has been put from the stream.
         Me.FlashPlayerControl1.FlashMethod_Play()
     End Sub

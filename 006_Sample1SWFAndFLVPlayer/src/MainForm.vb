@@ -57,9 +57,7 @@ Partial Public Class MainForm
 
 	Private Function FlashPlayerControl1_GlobalLoadExternalResource(ByVal strPath As String) As Stream Handles FlashPlayerControl1.GlobalLoadExternalResource
 		If (strPath = "http://FLV/FlashVideo.flv") AndAlso strFLVPath <> "" Then
-			Dim str As Stream
-			str = File.OpenRead(strFLVPath)
-			Return str
+			Return File.OpenRead(strFLVPath)
 		End If
 		Return Nothing
 	End Function

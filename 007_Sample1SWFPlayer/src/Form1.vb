@@ -44,10 +44,8 @@ Public Class Form1
 
 #Region " Load SWF from file "
     Private Sub PlaySWFFromFileButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySWFFromFileButton.Click
-        Dim result As DialogResult
-        result = OpenSWFFileDialog.ShowDialog()
         ' Cancel leaves the current movie playing.
-        If (result = DialogResult.OK) Then
+        If (OpenSWFFileDialog.ShowDialog() = DialogResult.OK) Then
             ' Note: In difference to shockwaveflash control you can open SWF file with help
             '       of the Movie property as bellow. With Loadmovie() method it is not possible to be load SWF from file.
             FlashPlayerControl1.FlashProperty_Movie = OpenSWFFileDialog.FileName
@@ -69,17 +67,15 @@ Public Class Form1
 
 #Region " More about FlashPlayerControl page in your default browser "
     Private Sub MoreAboutComponentButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoreAboutComponentButton.Click
-        Dim retVar As Integer
         ' A null operation lets the shell use its default verb, opening the address in the default
         ' browser.
-        retVar = ShellExecuteA(Nothing, Nothing, "http://www.flashplayercontrol.com/dotnet/", Nothing, Nothing, SW_SHOW)
+        ShellExecuteA(Nothing, Nothing, "http://www.flashplayercontrol.com/dotnet/", Nothing, Nothing, SW_SHOW)
     End Sub
 #End Region
 
 #Region " Order FlashPlayerControl page in your default browser "
     Private Sub OrderButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderButton.Click
-        Dim retVar As Integer
-        retVar = ShellExecuteA(Nothing, Nothing, "http://www.flashplayercontrol.com/dotnet/order.html", Nothing, Nothing, SW_SHOW)
+        ShellExecuteA(Nothing, Nothing, "http://www.flashplayercontrol.com/dotnet/order.html", Nothing, Nothing, SW_SHOW)
     End Sub
 #End Region
 
