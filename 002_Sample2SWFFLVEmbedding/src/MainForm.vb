@@ -73,7 +73,7 @@ Partial Public Class MainForm
 	' 
 	' Embed an FLV file
 	'
-	Private Shadows Function FlashPlayerControl1_GlobalLoadExternalResource(Byval strPath As String) As System.IO.Stream Handles FlashPlayerControl1.GlobalLoadExternalResource
+	Private Function FlashPlayerControl1_GlobalLoadExternalResource(ByVal strPath As String) As System.IO.Stream Handles FlashPlayerControl1.GlobalLoadExternalResource
 		' The embedded SWF is set to request an FLV file from an external server.
 		' No need to actually set a path to any server
 		' Because we embed SWF in assembly, we can catch the request and return file as stream.
