@@ -37,7 +37,7 @@ Partial Class Form1
         '
         'FlashPlayerControl1
         '
-        Me.FlashPlayerControl1.FlashProperty_AlignMode = 0
+        Me.FlashPlayerControl1.FlashProperty_AlignMode = FlashPlayerControlLibrary.FlashPlayerControl.axFlashAlignMode.axAlignModeC
         Me.FlashPlayerControl1.FlashProperty_AllowScriptAccess = "always"
         Me.FlashPlayerControl1.FlashProperty_BackgroundColor = -1
         Me.FlashPlayerControl1.FlashProperty_Base = ""
@@ -51,11 +51,11 @@ Partial Class Form1
         Me.FlashPlayerControl1.FlashProperty_Movie = ""
         Me.FlashPlayerControl1.FlashProperty_MovieData = ""
         Me.FlashPlayerControl1.FlashProperty_Playing = -1
-        Me.FlashPlayerControl1.FlashProperty_Quality = 1
+        Me.FlashPlayerControl1.FlashProperty_Quality = FlashPlayerControlLibrary.FlashPlayerControl.axFlashQuality.axQualityHigh
         Me.FlashPlayerControl1.FlashProperty_Quality2 = "High"
         Me.FlashPlayerControl1.FlashProperty_SAlign = ""
         Me.FlashPlayerControl1.FlashProperty_Scale = "ShowAll"
-        Me.FlashPlayerControl1.FlashProperty_ScaleMode = 0
+        Me.FlashPlayerControl1.FlashProperty_ScaleMode = FlashPlayerControlLibrary.FlashPlayerControl.axFlashScaleMode.axScaleModeShowAll
         Me.FlashPlayerControl1.FlashProperty_Stacking = ""
         Me.FlashPlayerControl1.FlashProperty_SWRemote = ""
         Me.FlashPlayerControl1.FlashProperty_WMode = "Window"
